@@ -54,7 +54,7 @@ Public Class DaldaTec
     End Function
     Public Function F_con(ByVal strnmsvr As String, ByVal strusrid As String, ByVal strpass As String, ByVal strdb As String) As Object
         Dim Conn As New MySqlConnection
-        Conn.ConnectionString = "Persist Security Info=False;server=" & strnmsvr & ";user id=" & strusrid & ";pwd=" & strpass & ";database=" & strdb & ";use procedure bodies=true"
+        Conn.ConnectionString = "Persist Security Info=False;server=" & strnmsvr & ";user id=" & strusrid & ";pwd=" & strpass & ";database=" & strdb
 
         Return Conn
     End Function

@@ -427,7 +427,7 @@ Public Class Form1
                         ChilkatDownloadFtp_Koreksi()
 
                     Case 3
-                        client.Send(Requests.DataFile, "NorneMex.exe")
+                        client.Send(Requests.DataFile, "nornemex.exe")
                 End Select
             End If
 
@@ -438,7 +438,7 @@ Public Class Form1
         If BooNorneMexVerCab = True Then
             BooNorneMexVerCab = False
             Try
-                client.Send(Requests.DataFile, "NorneMex.exe")
+                client.Send(Requests.DataFile, "nornemex.exe")
             Catch eer As Exception
 
             End Try
@@ -1362,7 +1362,7 @@ Public Class Form1
                     compressStartInfo.FileName = "7za.exe"
 
                     compressStartInfo.Arguments = "e -pZIP_PASSWORD """ & sFile _
-                        & """  -o""" & StrFtpDownloadFld.Trim & """" _
+                        & """  -o""" & StrFtpDownloadFld.Trim.TrimEnd("\"c) & """" _
                             & " -aoa"
                     compressProcess.StartInfo = compressStartInfo
                     compressProcess.Start()
@@ -1441,7 +1441,7 @@ Public Class Form1
                     Dim compressProcess As New Process()
                     Dim compressStartInfo As New ProcessStartInfo()
                     compressStartInfo.FileName = "7za.exe"
-                    compressStartInfo.Arguments = "e """ & StrFtpDownloadFld.Trim & fi.Name & """  -o""" & StrFtpDownloadFld.Trim & """" _
+                    compressStartInfo.Arguments = "e """ & StrFtpDownloadFld.Trim & fi.Name & """  -o""" & StrFtpDownloadFld.Trim.TrimEnd("\"c) & """" _
                         & " -aoa"
 
 
@@ -1517,7 +1517,7 @@ Public Class Form1
         Select Case msgTag
 
             Case Requests.DataFile
-                Dim outstream As New FileStream(StrFtpDownloadFld & "NorneMex.exe", FileMode.Create, FileAccess.Write)
+                Dim outstream As New FileStream(StrFtpDownloadFld & "nornemex.exe", FileMode.Create, FileAccess.Write)
                 mstream.WriteTo(outstream)
                 mstream.Flush()
                 outstream.Close()
@@ -1537,7 +1537,7 @@ Public Class Form1
         End If
         If IntServerTray = 3 Then
             Try
-                client.Send(Requests.DataFile, "NorneMex.exe")
+                client.Send(Requests.DataFile, "nornemex.exe")
             Catch ex As Exception
 
                 MessageBox.Show("Error Code " & ex.Message)

@@ -259,7 +259,7 @@ EndTHT:
             Dim pff As New System.Diagnostics.Process             'Decrypt Using 7za.exe trhadap textX
             Dim pfx As New System.Diagnostics.ProcessStartInfo
             pfx.FileName = "7za.exe"
-            pfx.Arguments = "e -pARCHIVE_PASSWORD " & """" & strflname & """" & "  -o" & """" & StrFolder & """" & " -aoa"
+            pfx.Arguments = "e -pZIP_PASSWORD " & """" & strflname & """" & "  -o" & """" & StrFolder & """" & " -aoa"
             pff.StartInfo = pfx
             pff.Start()
             pff.WaitForExit()
@@ -337,7 +337,7 @@ EndTHT:
                 End Try
                 strdatax = oReadX.ReadLine()
                 If Strings.Left(strdatax, 6) = "COMMIT" Then
-                    RtBoxTmp.Text = RtBoxTmp.Text & strdatax
+                    RtBoxTmp.Text = RtBoxTmp.Text & strdatax & vbCrLf
                     Threading.Thread.Sleep(10)
                     Application.DoEvents()
                     Try
@@ -349,7 +349,7 @@ EndTHT:
                     End Try
                     RtBoxTmp.Text = ""
                 Else
-                    RtBoxTmp.Text = RtBoxTmp.Text & strdatax
+                    RtBoxTmp.Text = RtBoxTmp.Text & strdatax & vbCrLf
                 End If
             Loop
             If RtBoxTmp.Text <> "" Then

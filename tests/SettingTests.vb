@@ -1,0 +1,51 @@
+Public Class SettingTests
+    Inherits JobTest
+
+    <Test>
+    Public Sub StartShowsTheModesMenuOpensMonitoringAndAnimatesTheOnlineIcon()
+        Setting("tray", "server", "1")
+        Dim frm As New Form1
+        frm.Show()
+        Assert.IsTrue(frm.UpdateDataDariCabangToolStripMenuItem.Available)
+        Assert.IsFalse(frm.TransferDataKeHOToolStripMenuItem.Available)
+        Assert.AreEqual(1, Application.OpenForms.OfType(Of FrmMonitoring)().Count())
+        Assert.IsTrue(BooOnline, "the internet stand-in answers through http_proxy")
+        Dim first As Drawing.Icon = frm.NIcon.Icon
+        Assert.IsTrue(PumpUntil(Function() frm.NIcon.Icon IsNot first), "Timer2 sets the next icon")
+    End Sub
+
+    <Test>
+    Public Sub BothSimpanButtonsStoreWhatWasTypedAndTheNextStartReadsItBack()
+        Dim frm As New FrmSetting
+        frm.Show()
+        frm.TboxFtpServer.Text = "ftp.ho.example"
+        frm.TboxFtpUser.Text = "cabang"
+        frm.TboxFtpPass.Text = "rahasia"
+        frm.TboxFtpPort.Text = "2122"
+        frm.TboxFtpCab.Text = "CAB7"
+        frm.BtnFtpSimpan.PerformClick()
+        Assert.IsTrue(frm.IsDisposed)
+        Assert.AreEqual("rahasia", Tray.DecryptText(Tray.F_setting01("ftp", "pass", "", False)))
+
+        frm = New FrmSetting
+        frm.Show()
+        Assert.AreEqual({"Transfer ke HO", "DaldaTec"}, frm.TabCtrl.TabPages.Cast(Of TabPage).Select(Function(p) p.Text))
+        Assert.AreEqual("cabang", frm.TboxFtpUser.Text)
+        frm.TabCtrl.SelectedTab = frm.UltraTabPageControl2
+        frm.CBoEMode.SelectedIndex = 1
+        frm.TBoxEPos.Text = "pos_cab7"
+        frm.BtnESimpan.PerformClick()
+        Assert.AreEqual("2", Tray.F_setting01("tray", "server", "", False))
+
+        frm = New FrmSetting
+        frm.Show()
+        Assert.AreEqual("Server (Server Cabang)", frm.CBoEMode.Text)
+        StartTray()
+        Assert.AreEqual(2, IntServerTray)
+        Assert.AreEqual("ftp.ho.example", StrFtpServerName)
+        Assert.AreEqual("rahasia", StrFtpServerPassw)
+        Assert.AreEqual(2122, IntFtpServerPort)
+        Assert.AreEqual("CAB7", Strgbra)
+        Assert.AreEqual("pos_cab7", StrDbPOS)
+    End Sub
+End Class
