@@ -135,9 +135,9 @@ Public MustInherit Class JobTest
         Return result
     End Function
 
-    ''' <summary>Runs Debian's 7za with the program's zip password.</summary>
+    ''' <summary>Runs Debian's 7za.</summary>
     Protected Shared Sub SevenZip(ByVal arguments As String)
-        Dim p As Process = Process.Start(New ProcessStartInfo("7za", "-pZIP_PASSWORD -y " & arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p As Process = Process.Start(New ProcessStartInfo("7za", "-y " & arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         p.StandardOutput.ReadToEnd()
         p.WaitForExit()
     End Sub

@@ -15,6 +15,15 @@ Public Class SettingTests
     End Sub
 
     <Test>
+    Public Sub AboutShowsTheTitleAndVersionAndExitClosesTheProgram()
+        Dim tray As Form1 = StartTray()
+        tray.AboutToolStripMenuItem.PerformClick()
+        Assert.AreEqual("DaldaTec Version 1.0.0.0", tray.NIcon.BalloonTipText)
+        tray.ExitToolStripMenuItem.PerformClick()
+        Assert.IsTrue(tray.IsDisposed)
+    End Sub
+
+    <Test>
     Public Sub BothSimpanButtonsStoreWhatWasTypedAndTheNextStartReadsItBack()
         Dim frm As New FrmSetting
         frm.Show()
