@@ -67,7 +67,7 @@ Namespace Chilkat
         Public ReadOnly Property NumFilesAndDirs As Integer
             Get
                 Try
-                    listing = Matching(pattern)
+                    listing = Matching(pattern, False)
                     Return listing.Count
                 Catch ex As Exception
                     LastErrorText = ex.Message
@@ -136,7 +136,7 @@ Namespace Chilkat
         Public Function MGetFiles(ByVal remotePattern As String, ByVal localFolder As String) As Integer
             Try
                 Dim n As Integer = 0
-                For Each item As FtpListItem In Matching(remotePattern)
+                For Each item As FtpListItem In Matching(remotePattern, True)
                     If client.DownloadFile(Path.Combine(LocalName(localFolder), item.Name), item.Name) = FtpStatus.Success Then n += 1
                 Next
                 Return n
@@ -150,7 +150,7 @@ Namespace Chilkat
         Public Function DeleteMatching(ByVal remotePattern As String) As Integer
             Try
                 Dim n As Integer = 0
-                For Each item As FtpListItem In Matching(remotePattern)
+                For Each item As FtpListItem In Matching(remotePattern, True)
                     client.DeleteFile(item.Name)
                     n += 1
                 Next
@@ -171,9 +171,9 @@ Namespace Chilkat
             End Try
         End Function
 
-        Private Function Matching(ByVal wildcard As String) As List(Of FtpListItem)
+        Private Function Matching(ByVal wildcard As String, ByVal filesOnly As Boolean) As List(Of FtpListItem)
             Dim rx As New Regex("^" & Regex.Escape(wildcard).Replace("\*", ".*").Replace("\?", ".") & "$", RegexOptions.IgnoreCase)
-            Return client.GetListing().Where(Function(item) item.Type = FtpObjectType.File AndAlso rx.IsMatch(item.Name)).ToList()
+            Return client.GetListing().Where(Function(item) (item.Type = FtpObjectType.File OrElse Not filesOnly) AndAlso rx.IsMatch(item.Name)).ToList()
         End Function
 
         ''' <summary>The program passes Windows paths; here they take this system's separator.</summary>
