@@ -51,13 +51,7 @@ Public Class tcpConnection
         SyncLock sendLock
             stream.Write(New Byte() {msgTag, kind}, 0, 2)
             stream.Write(BitConverter.GetBytes(payload.Length), 0, 4)
-            Dim pos As Integer = 0
-            Do While pos < payload.Length
-                Dim n As Integer = Math.Min(bufferSize, payload.Length - pos)
-                stream.Write(payload, pos, n)
-                pos += n
-            Loop
-            stream.Flush()
+            stream.Write(payload, 0, payload.Length)
         End SyncLock
     End Sub
 

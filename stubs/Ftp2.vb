@@ -14,9 +14,9 @@ Namespace Chilkat
         Public Property Port As Integer = 21
         Public Property LastErrorText As String = ""
         Public Property AsyncLog As String = ""
+        Public Property ListPattern As String = "*"
 
         Private client As FtpClient
-        Private pattern As String = "*"
         Private listing As New List(Of FtpListItem)
         Private worker As Thread
         Private aborted As Boolean
@@ -54,20 +54,11 @@ Namespace Chilkat
             Return True
         End Function
 
-        Public Property ListPattern As String
-            Get
-                Return pattern
-            End Get
-            Set(ByVal value As String)
-                pattern = value
-            End Set
-        End Property
-
         ''' <summary>Lists the remote folder's entries that match ListPattern; -1 on failure.</summary>
         Public ReadOnly Property NumFilesAndDirs As Integer
             Get
                 Try
-                    listing = Matching(pattern, False)
+                    listing = Matching(ListPattern, False)
                     Return listing.Count
                 Catch ex As Exception
                     LastErrorText = ex.Message

@@ -33,9 +33,7 @@ Public MustInherit Class JobTest
 
     <TearDown>
     Public Sub CleanUp()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            frm.Dispose()
-        Next
+        CloseForms()
         For Each name As String In databases
             Exec("", "DROP DATABASE IF EXISTS `" & name & "`")
         Next
@@ -43,6 +41,12 @@ Public MustInherit Class JobTest
         Directory.Delete(RunDir, True)
         File.Delete(UserConfig)
         If savedConfig IsNot Nothing Then File.WriteAllBytes(UserConfig, savedConfig)
+    End Sub
+
+    Protected Shared Sub CloseForms()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            frm.Dispose()
+        Next
     End Sub
 
     Protected Function Folder(ByVal name As String) As String

@@ -26,9 +26,9 @@ Public Class RuleTests
         tray.NIcon.BalloonTipText = ""
         Tick(tray)
         Assert.AreEqual("", tray.NIcon.BalloonTipText, "no second transfer in the same slot")
-        For Each name As String In {"StrTransferHOJam1", "StrTransferHOJam2", "StrTransferHOJam3", "StrTransferHOJam4", "StrTransferHOJam5", "StrTransferHOJam6"}
-            GetType(Form1).Assembly.GetType("DaldaTec.DaldaTecMod").GetField(name).SetValue(Nothing, Now.AddMinutes(5).ToString("HHmm"))
-        Next
+        Dim later As String = Now.AddMinutes(5).ToString("HHmm")
+        StrTransferHOJam1 = later : StrTransferHOJam2 = later : StrTransferHOJam3 = later
+        StrTransferHOJam4 = later : StrTransferHOJam5 = later : StrTransferHOJam6 = later
         Tick(tray)
         Assert.AreEqual("1", StrStaTransferkeHO, "the next slot may start again")
     End Sub

@@ -27,9 +27,7 @@ Public Class TransferTests
 
     ''' <summary>Switches this machine's settings to the head office's and starts its tray.</summary>
     Private Function HeadOffice(ByVal database As String) As Form1
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            frm.Dispose()
-        Next
+        CloseForms()
         Setting("tray", "server", "1")
         Setting("tray", "dbpos", database)
         Setting("tray", "dbpersonalia", "dtho_hr")
