@@ -287,6 +287,10 @@ Public Class Form1
         Me.Close()
     End Sub
 
+    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        NIcon.Visible = False
+    End Sub
+
     Private Sub TransferDataKeHOToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransferDataKeHOToolStripMenuItem.Click
         Try
             If DaldaTec1.GotInternet() = True Then

@@ -352,7 +352,7 @@ EndTHT:
                     RtBoxTmp.Text = RtBoxTmp.Text & strdatax & vbCrLf
                 End If
             Loop
-            If RtBoxTmp.Text <> "" Then
+            If RtBoxTmp.Text.Trim <> "" Then
                 Try
                     Dim STHTcmd2 As New MySqlCommand(RtBoxTmp.Text, tht_cn)
                     STHTcmd2.ExecuteNonQuery()

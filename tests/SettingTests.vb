@@ -21,6 +21,7 @@ Public Class SettingTests
         Assert.AreEqual("DaldaTec Version 1.0.0.0", tray.NIcon.BalloonTipText)
         tray.ExitToolStripMenuItem.PerformClick()
         Assert.IsTrue(tray.IsDisposed)
+        Assert.IsFalse(tray.NIcon.Visible, "the tray icon goes with the program")
     End Sub
 
     <Test>

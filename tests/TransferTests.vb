@@ -69,6 +69,7 @@ Public Class TransferTests
             Dim monitor As FrmMonitoring = Application.OpenForms.OfType(Of FrmMonitoring)().Single()
             tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
             Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses), monitor.RtBox.Text)
+            StringAssert.DoesNotContain("Error code", monitor.RtBox.Text)
         Next
 
         CollectionAssert.AreEquivalent({"B1|CAB1|Gula|5", "B2|CAB1|null|7", "B3|CAB1|Kopi O Neil|9", "X1|CAB2|Teh|1"}, Rows("dtho_pos", "SELECT kode, branch, nama, qty FROM barang"))
