@@ -15,10 +15,11 @@ Public Class LanTests
     End Function
 
     ''' <summary>Asks the listener for a file and returns what arrives within a few seconds.</summary>
-    Private Shared Function Ask(ByVal port As String, ByVal name As String) As Byte()
+    Private Function Ask(ByVal port As String, ByVal name As String) As Byte()
         Dim received As Byte() = Nothing
         Dim arrived As New ManualResetEvent(False)
         Dim conn As New tcpConnection("127.0.0.1", port)
+        opened.Add(conn)
         AddHandler conn.DataReceived, Sub(sender, tag, stream)
                                           received = stream.ToArray()
                                           arrived.Set()
@@ -27,6 +28,27 @@ Public Class LanTests
         arrived.WaitOne(3000)
         Return received
     End Function
+
+    Private opened As New List(Of Object)
+
+    ''' <summary>
+    ''' Closes the sockets of what the test opened, the trays' too, so that no LAN thread outlives
+    ''' the test: Mono may crash when it aborts one as the tests' domain unloads.
+    ''' </summary>
+    <TearDown>
+    Public Sub CloseLan()
+        opened.AddRange(Application.OpenForms.OfType(Of Form1)())
+        opened.ForEach(AddressOf Shut)
+    End Sub
+
+    Private Shared Sub Shut(ByVal owner As Object)
+        For Each field As Reflection.FieldInfo In owner.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim value As Object = field.GetValue(owner)
+            If TypeOf value Is TcpListener Then DirectCast(value, TcpListener).Stop()
+            If TypeOf value Is TcpClient Then DirectCast(value, TcpClient).Close()
+            If TypeOf value Is clsListener OrElse TypeOf value Is tcpConnection Then Shut(value)
+        Next
+    End Sub
 
     <Test>
     Public Sub ServerSendsAFileFromItsDownloadFolderOnlyFromInsideIt()
@@ -50,6 +72,7 @@ Public Class LanTests
         Dim port As String = FreePort()
         Dim newer As String = GetType(Assert).Assembly.Location
         Dim server As New clsListener(port, 8192)
+        opened.Add(server)
         AddHandler server.ConnectionRequest, Sub(requestor As TcpClient, ByRef allow As Boolean) allow = True
         AddHandler server.StringReceived, Sub(sender, tag, message) sender.SendFile(tag, newer)
         SiteSettings("3", "cab1", "", "")
