@@ -97,7 +97,7 @@ Public Class DaldaTec
             Dim encoding As System.Text.Encoding = System.Text.Encoding.UTF8
             Return encoding.GetString(ms.ToArray)
         Catch exd As Exception
-            Return exd.Message
+            Return ""
         End Try
     End Function
     Public Function GotInternet() As Boolean

@@ -362,7 +362,7 @@ Public Class Form1
 
         FrmProgress1.Close()
 
-        If Not ftpX.AsyncSuccess And BooFrmProgress = True Then
+        If Not ftpX.AsyncSuccess Then
         Else
             If File.Exists(sFile) Then
                 Try
@@ -455,7 +455,7 @@ Public Class Form1
 
                 Dim file_pathDownload As String = StrFtpDownloadFld & "nornemex.exe"
                 Dim VersionInfo_New As FileVersionInfo = FileVersionInfo.GetVersionInfo(file_pathDownload)
-                If CInt(VersionInfo_Old.FileVersion.Replace(".", "")) < CInt(VersionInfo_New.FileVersion.Replace(".", "")) Then
+                If New Version(VersionInfo_Old.FileVersion) < New Version(VersionInfo_New.FileVersion) Then
                     Try
                         File.Copy(file_pathDownload, file_path, True)
                         File.Delete(file_pathDownload)
@@ -583,7 +583,10 @@ Public Class Form1
                     Dim fi As IO.FileInfo
                     For Each fi In aryFi
                         Try
+                            Dim IntTry As Integer = 0
                             Do
+                                IntTry = IntTry + 1
+                                If IntTry > 3 Then Exit Try
                             Loop Until Me.FUpdate_koreksi(StrFtpDownloadFld.Trim & fi.Name) = True
                             If File.Exists(StrFtpDownloadFld.Trim & fi.Name) Then
                                 File.Delete(StrFtpDownloadFld.Trim & fi.Name)
@@ -650,7 +653,10 @@ Public Class Form1
                     End Try
                 End If
             End If
+            Dim IntTry As Integer = 0
             Do
+                IntTry = IntTry + 1
+                If IntTry > 3 Then Exit Do
             Loop Until Me.ChilkatUploadFtp(fi.Name.Trim) = True
 
         Next
@@ -738,6 +744,7 @@ Public Class Form1
                 End If
 
             Loop
+            sr1.Close()
         Catch ex As Exception
             MessageBox.Show("Error Code : " & ex.Message)
         End Try
@@ -859,6 +866,7 @@ Public Class Form1
                                 If strX = "string" Then
                                     strX = IIf(IsDBNull(dtrs(i)), "null", dtrs(i).ToString.Trim)
                                     If Not strX.Trim = "null" Then
+                                        strX = strX.Replace("\", "\\")
                                         strX = strX.Replace("'", " ")
                                         strX = "'" + strX + "'"
                                     End If
@@ -866,7 +874,7 @@ Public Class Form1
                                     dtp.Value = dtrs(i)
                                     strX = "'" & dtp.Value.Year & "-" & dtp.Value.Month & "-" & dtp.Value.Day & " " & dtp.Value.Hour & ":" & dtp.Value.Minute & ":" & dtp.Value.Second & "'"
                                 Else
-                                    strX = IIf(IsDBNull(dtrs(i)), "null", dtrs(i))
+                                    strX = IIf(IsDBNull(dtrs(i)), "null", Convert.ToString(dtrs(i), Globalization.CultureInfo.InvariantCulture))
                                 End If
                             Catch ex As Exception
                                 strX = "null"
@@ -895,7 +903,7 @@ Public Class Form1
                         sw.Write("" & vbCrLf)
                     End If
                 Catch ex As Exception
-
+                    If dtrs IsNot Nothing Then dtrs.Close()
                 End Try
             Next
 
@@ -972,7 +980,9 @@ Public Class Form1
 
         If File.Exists(fl1) = False Then
             MessageBox.Show("File Konfigurasi Tabel tidak ketemu, Hubungin Bagian IT", "Transfer Dibatalkan")
-            Me.Close()
+            Me.Cursor = Cursors.Default
+            FrmProgress1.Close()
+            Return True
         End If
         Try
             Dim sr1 As New StreamReader(fl1)
@@ -1025,6 +1035,7 @@ Public Class Form1
                 End If
 
             Loop
+            sr1.Close()
         Catch ex As Exception
             MessageBox.Show("Error Code : " & ex.Message)
         End Try
@@ -1144,6 +1155,7 @@ Public Class Form1
                                 If strX = "string" Then
                                     strX = IIf(IsDBNull(dtrs(i)), "null", dtrs(i).ToString.Trim)
                                     If Not strX.Trim = "null" Then
+                                        strX = strX.Replace("\", "\\")
                                         strX = strX.Replace("'", " ")
                                         strX = "'" + strX + "'"
                                     End If
@@ -1151,7 +1163,7 @@ Public Class Form1
                                     dtp.Value = dtrs(i)
                                     strX = "'" & dtp.Value.Year & "-" & dtp.Value.Month & "-" & dtp.Value.Day & " " & dtp.Value.Hour & ":" & dtp.Value.Minute & ":" & dtp.Value.Second & "'"
                                 Else
-                                    strX = IIf(IsDBNull(dtrs(i)), "null", dtrs(i))
+                                    strX = IIf(IsDBNull(dtrs(i)), "null", Convert.ToString(dtrs(i), Globalization.CultureInfo.InvariantCulture))
                                 End If
                             Catch ex As Exception
                                 strX = "null"
@@ -1180,7 +1192,7 @@ Public Class Form1
                         sw.Write("" & vbCrLf)
                     End If
                 Catch ex As Exception
-
+                    If dtrs IsNot Nothing Then dtrs.Close()
                 End Try
             Next
 
@@ -1425,11 +1437,15 @@ Public Class Form1
         FrmProgress1.Label1.Refresh()
 
         If nf < 0 Then
+            FrmProgress1.Close()
+            ftpx.Disconnect()
             Exit Function
         End If
 
         Dim nd As Integer = ftpx.DeleteMatching("koreksi_" + Strgbra.ToLower.Trim + "*.zip")
         If nd < 0 Then
+            FrmProgress1.Close()
+            ftpx.Disconnect()
             Exit Function
         End If
 
@@ -1556,6 +1572,7 @@ Public Class Form1
         Dim conf As New DaldaTec
         Dim strdb As String
         Dim rtb As New RichTextBox
+        Dim BooKoreksi As Boolean = True
         conkore.ConnectionString = "server=" & StrSvr _
                                 & ";user id=" & StrUser _
                                 & ";pwd=" & StrPass _
@@ -1608,6 +1625,7 @@ Public Class Form1
                             conkore.Open()
 
                         Catch errdbx As Exception
+                            BooKoreksi = False
                             Exit Do
                         End Try
 
@@ -1618,7 +1636,7 @@ Public Class Form1
                         cmdx = New MySqlCommand(rtb.Text, conkore)
                         cmdx.ExecuteNonQuery()
                     Catch errpost As Exception
-
+                        BooKoreksi = False
                     End Try
                     rtb.Text = ""
                 Else
@@ -1632,6 +1650,7 @@ Public Class Form1
                     cmdx = New MySqlCommand(rtb.Text, conkore)
                     cmdx.ExecuteNonQuery()
                 Catch errpost As Exception
+                    BooKoreksi = False
                 End Try
             End If
 
@@ -1650,7 +1669,7 @@ Public Class Form1
 
         Me.Cursor = Cursors.Default
 
-        Return True
+        Return BooKoreksi
     End Function
     Private Sub CheckInstanceOfApp()
         Dim p As Process

@@ -38,7 +38,10 @@ Public Class FrmMonitoring
                     If Booftpproses = False Then    'Booftp cegah tombol download ditekan berluang luang, proses harus selesai baru sekan ditekan lagi
                         Booftpproses = True
                         BooUpdateDataDariCabang = False
+                        Dim IntTry As Integer = 0
                         Do Until ChilkatDownloadFtp()
+                            IntTry = IntTry + 1
+                            If IntTry >= 3 Then Exit Do
                         Loop
                         UpdatekeServer()            'Setelah proses download lakukan Update Ke Server.
                     End If
@@ -57,7 +60,10 @@ Public Class FrmMonitoring
                         RtBox.ScrollToCaret()
                     Else
                         RtBox.BackColor = Color.DarkGreen
+                        Dim IntTry As Integer = 0
                         Do Until ChilkatDownloadFtp()
+                            IntTry = IntTry + 1
+                            If IntTry >= 3 Then Exit Do
                         Loop
                     End If
                 Catch ex As Exception
@@ -70,7 +76,7 @@ Public Class FrmMonitoring
         End If
         If CBoxAutoCheck.Checked = True Then
             IntFileCheckCount = IntFileCheckCount + 1
-            If BooUpdatePOS = True And IntFileCheckCount >= 60 Then UpdatekeServer()        '1 Menit cek file
+            If BooUpdatePOS = True And Booftpproses = False And IntFileCheckCount >= 60 Then Booftpproses = True : UpdatekeServer()        '1 Menit cek file
             If IntFileCheckCount > 60 Then IntFileCheckCount = 0
         End If
     End Sub
@@ -151,7 +157,7 @@ Public Class FrmMonitoring
             FrmProgress1.Close()
             RtBox.AppendText("" & Now.ToString("[dd-MM-yyyy HH:mm:ss]  ") & "Selesai proses Download file " & rowN(0) & vbCrLf)
             RtBox.ScrollToCaret()
-            If ftp.AsyncSuccess = False And BooFrmProgress = True Then
+            If ftp.AsyncSuccess = False Then
                 RtBox.AppendText("" & Now.ToString("[dd-MM-yyyy HH:mm:ss]  ") & ftp.AsyncLog & vbCrLf)
                 RtBox.ScrollToCaret()
             Else
@@ -169,6 +175,7 @@ Public Class FrmMonitoring
         ftp.Disconnect()
         ChilkatDownloadFtp = True
 EndTHT:
+        ftp.Disconnect()
     End Function
 
     Sub UpdatekeServer()
@@ -255,6 +262,7 @@ EndTHT:
             FrmProgress1.Close()
             Return True
         End Try
+        Dim BooExtract As Boolean = False
         Try
             Dim pff As New System.Diagnostics.Process             'Decrypt Using 7za.exe trhadap textX
             Dim pfx As New System.Diagnostics.ProcessStartInfo
@@ -263,6 +271,7 @@ EndTHT:
             pff.StartInfo = pfx
             pff.Start()
             pff.WaitForExit()
+            BooExtract = True
         Catch ex As Exception
             RtBox.AppendText("" & Now.ToString("[dd-MM-yyyy HH:mm:ss]  ") & "Error code " & ex.Message & vbCrLf)
             RtBox.ScrollToCaret()
@@ -275,7 +284,7 @@ EndTHT:
             RtBox.ScrollToCaret()
             BooFileCorrupt = True
             FrmProgress1.Close()
-            If System.IO.File.Exists(strflname) Then System.IO.File.Delete(strflname)
+            If BooExtract And System.IO.File.Exists(strflname) Then System.IO.File.Delete(strflname)
             Return True
         End If
         Dim tht_cn As New MySqlConnection
@@ -365,6 +374,7 @@ EndTHT:
         Catch ex As Exception
             RtBox.AppendText("" & Now.ToString("[dd-MM-yyyy HH:mm:ss]  ") & "Error code " & ex.Message & vbCrLf)
             RtBox.ScrollToCaret()
+            BooFileCorrupt = True
         End Try
         tht_cn.Close()
         If System.IO.File.Exists(DecryptfileX) = True Then

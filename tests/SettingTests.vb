@@ -15,6 +15,18 @@ Public Class SettingTests
     End Sub
 
     <Test>
+    Public Sub StartedFromAnotherFolderTheProgramRunsInItsOwnAndReadsItsSettings()
+        Dim home As String = Folder("home")
+        Dim start As New ProcessStartInfo("mono", """" & GetType(Form1).Assembly.Location & """") With {.UseShellExecute = False, .WorkingDirectory = Folder("elsewhere")}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = home
+        Dim program As Process = Process.Start(start)
+        Dim copied As String = Path.Combine(home, "NorneMex", "myconfig.xml")
+        PumpUntil(Function() File.Exists(copied) OrElse program.HasExited)
+        If Not program.HasExited Then program.Kill()
+        Assert.IsTrue(File.Exists(copied))
+    End Sub
+
+    <Test>
     Public Sub AboutShowsTheTitleAndVersionAndExitClosesTheProgram()
         Dim tray As Form1 = StartTray()
         tray.AboutToolStripMenuItem.PerformClick()
@@ -57,5 +69,6 @@ Public Class SettingTests
         Assert.AreEqual(2122, IntFtpServerPort)
         Assert.AreEqual("CAB7", Strgbra)
         Assert.AreEqual("pos_cab7", StrDbPOS)
+        Assert.AreEqual("", Tray.DecryptText("bukan sandi"), "an unreadable value decrypts to nothing")
     End Sub
 End Class

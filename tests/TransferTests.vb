@@ -1,4 +1,5 @@
-''' <summary>Transfer Data ke HO (branch) and Update data dari Cabang (head office).</summary>
+''' <summary>Transfer Data ke HO (branch) and Update data dari Cabang (head office), in a culture that writes decimals with a comma.</summary>
+<SetCulture("id-ID")>
 Public Class TransferTests
     Inherits JobTest
 
@@ -7,7 +8,7 @@ Public Class TransferTests
     ''' <summary>A branch server's settings, databases and tabel.txt / tabel2.txt.</summary>
     Private Sub Branch(ByVal database As String)
         SiteSettings("2", "cab1", database, "dtcab_hr")
-        CreateDatabase(database, "CREATE TABLE barang (kode VARCHAR(10) PRIMARY KEY, branch VARCHAR(10), nama VARCHAR(40) NULL, tgl DATETIME, qty INT)")
+        CreateDatabase(database, "CREATE TABLE barang (kode VARCHAR(10) PRIMARY KEY, branch VARCHAR(10), nama VARCHAR(40) NULL, tgl DATETIME, qty DECIMAL(6,2))")
         CreateDatabase("dtcab_hr", "CREATE TABLE pegawai (nik VARCHAR(10) PRIMARY KEY, branch VARCHAR(10), nama VARCHAR(40))")
         Exec(database, "INSERT INTO barang VALUES (@p0, 'CAB1', @p1, @p2, @p3)", "B1", "Gula", New Date(2026, 12, 1, 8, 30, 0), 5)
         Exec(database, "INSERT INTO barang VALUES (@p0, 'CAB1', @p1, @p2, @p3)", "B2", DBNull.Value, New Date(2026, 12, 2, 9, 0, 0), 7)
@@ -52,8 +53,8 @@ Public Class TransferTests
         SevenZip("-pZIP_PASSWORD e """ & Path.Combine(FtpDir, personal) & """ -o""" & unpacked & """")
         Dim sql As String = File.ReadAllText(Path.Combine(unpacked, "CAB1" & Stamp & ".txt"))
         StringAssert.StartsWith("#dtcab_pos" & vbCrLf & "DELETE FROM `barang` WHERE `branch`='CAB1';", sql)
-        StringAssert.Contains("('B1','CAB1','Gula','2026-12-1 8:30:0',5 )", sql)
-        StringAssert.Contains("('B2','CAB1',null,'2026-12-2 9:0:0',7 )", sql)
+        StringAssert.Contains("('B1','CAB1','Gula','2026-12-1 8:30:0',5.00 )", sql)
+        StringAssert.Contains("('B2','CAB1',null,'2026-12-2 9:0:0',7.00 )", sql)
         StringAssert.Contains("'Kopi O Neil'", sql)
         StringAssert.Contains("('P1','CAB1','Siti' );", File.ReadAllText(Path.Combine(unpacked, "CAB1" & Stamp & "_personal.txt")))
     End Sub

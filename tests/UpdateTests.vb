@@ -24,11 +24,12 @@ Public Class UpdateTests
         Assert.IsTrue(tray.ChilkatDownloadFtp_Koreksi())
         CollectionAssert.AreEqual({"koreksi_cab2_01.zip"}, Directory.GetFiles(FtpDir).Select(AddressOf Path.GetFileName))
         CollectionAssert.AreEqual({"koreksi_cab1_01.sql"}, Directory.GetFiles(Path.Combine(RunDir, "download")).Select(AddressOf Path.GetFileName))
+        File.WriteAllText(Path.Combine(RunDir, "download", "koreksi_cab1_02.sql"), "UPDATE barang SET harga = 1;" & vbCrLf & "COMMIT;" & vbCrLf)
         tray.Intinternetcount = 89
         Tick(tray)
         CollectionAssert.AreEqual({"B1|9"}, Rows("dtk_pos", "SELECT * FROM barang"))
         CollectionAssert.AreEqual({"P1|Siti Aminah"}, Rows("dtk_hr", "SELECT * FROM pegawai"))
-        CollectionAssert.IsEmpty(Directory.GetFiles(Path.Combine(RunDir, "download")))
+        CollectionAssert.AreEqual({"koreksi_cab1_02.sql"}, Directory.GetFiles(Path.Combine(RunDir, "download")).Select(AddressOf Path.GetFileName), "a correction that fails is kept")
     End Sub
 
     <Test>
@@ -37,7 +38,8 @@ Public Class UpdateTests
         Dim installed As String = Path.Combine(RunDir, "nornemex.exe")
         File.Copy(GetType(Form1).Assembly.Location, installed)
         Dim newer As String = Path.Combine(Folder("source"), "nornemex.exe")
-        File.Copy(GetType(Assert).Assembly.Location, newer)
+        ' 1.2.6 is newer than 1.0.0.0, though its digits run together make a smaller number
+        File.Copy(Path.Combine(TestContext.CurrentContext.TestDirectory, "K4os.Compression.LZ4.dll"), newer)
         Dim newerVersion As String = FileVersionInfo.GetVersionInfo(newer).FileVersion
         UploadZip("nornemex_" & FileVersionInfo.GetVersionInfo(installed).FileVersion & ".zip", newer)
         Dim tray As Form1 = StartTray()
