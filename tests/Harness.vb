@@ -92,6 +92,14 @@ Public MustInherit Class JobTest
         GetType(Global.DaldaTec.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
     End Sub
 
+    ''' <summary>Clicks Update data dari Cabang and lets the head office's monitor work until it is done.</summary>
+    Protected Shared Function UpdateFromBranches(ByVal tray As Global.DaldaTec.Form1) As Global.DaldaTec.FrmMonitoring
+        Dim monitor As Global.DaldaTec.FrmMonitoring = Application.OpenForms.OfType(Of Global.DaldaTec.FrmMonitoring)().Single()
+        tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
+        Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses), monitor.RtBox.Text)
+        Return monitor
+    End Function
+
     ''' <summary>Lets the forms' timers and events run until the condition holds (at most 30 s).</summary>
     Protected Shared Function PumpUntil(ByVal condition As Func(Of Boolean)) As Boolean
         Dim limit As Date = Now.AddSeconds(30)

@@ -62,13 +62,9 @@ Public Class RuleTests
         CloseForms()
         BigFile(remote.FullName)
         Setting("tray", "server", "1")
-        tray = StartTray()
-        Dim monitor As FrmMonitoring = Application.OpenForms.OfType(Of FrmMonitoring)().Single()
         canceller.Start()
-        tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
-        Dim finished As Boolean = PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses)
+        UpdateFromBranches(StartTray())
         canceller.Dispose()
-        Assert.IsTrue(finished)
         Assert.IsTrue(File.Exists(remote.FullName), "the server keeps a zip whose download was cancelled")
     End Sub
 
@@ -84,10 +80,7 @@ Public Class RuleTests
 
         CloseForms()
         Setting("tray", "server", "1")
-        Dim tray As Form1 = StartTray()
-        Dim monitor As FrmMonitoring = Application.OpenForms.OfType(Of FrmMonitoring)().Single()
-        tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
-        Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses))
+        UpdateFromBranches(StartTray())
     End Sub
 
     <Test>
@@ -108,16 +101,13 @@ Public Class RuleTests
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
         Try
             Dim tray As Form1 = StartTray()
-            Dim monitor As FrmMonitoring = Application.OpenForms.OfType(Of FrmMonitoring)().Single()
-            tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
-            Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses))
+            Dim monitor As FrmMonitoring = UpdateFromBranches(tray)
             StringAssert.Contains("Tidak ada koneksi internet", monitor.RtBox.Text)
             StringAssert.Contains("Update Gagal, File tidak ketemu", monitor.RtBox.Text)
             CollectionAssert.AreEqual({"CAB6.zip"}, Directory.GetFiles(Path.Combine(RunDir, "download")).Select(AddressOf Path.GetFileName), "its database can't be opened")
 
             Environment.SetEnvironmentVariable("PATH", String.Join(":", searchPath.Split(":"c).Where(Function(d) Not File.Exists(Path.Combine(d, "7za.exe")))))
-            tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
-            Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses))
+            UpdateFromBranches(tray)
             CollectionAssert.AreEqual({"CAB6.zip"}, Directory.GetFiles(Path.Combine(RunDir, "download")).Select(AddressOf Path.GetFileName), "no extractor")
         Finally
             WebRequest.DefaultWebProxy = online

@@ -66,10 +66,7 @@ Public Class TransferTests
         For round As Integer = 1 To 2
             SiteSettings("2", "cab1", "dtcab_pos", "dtcab_hr")
             StartTray().TransferkeHO()
-            Dim tray As Form1 = HeadOffice("dtho_pos")
-            Dim monitor As FrmMonitoring = Application.OpenForms.OfType(Of FrmMonitoring)().Single()
-            tray.UpdateDataDariCabangToolStripMenuItem.PerformClick()
-            Assert.IsTrue(PumpUntil(Function() Not BooUpdateDataDariCabang AndAlso Not monitor.Booftpproses), monitor.RtBox.Text)
+            Dim monitor As FrmMonitoring = UpdateFromBranches(HeadOffice("dtho_pos"))
             StringAssert.DoesNotContain("Error code", monitor.RtBox.Text)
         Next
 
