@@ -138,7 +138,7 @@ Public Class FrmSetting
         If StrSetting <> "" And IsNumeric(StrSetting) Then
             Dim IVDex As System.Exception
             Try
-                CBoEMode.Text = CStr(CBoEMode.Items(CInt(StrSetting) - 1))
+                CBoEMode.Text = CBoEMode.Items(CInt(StrSetting) - 1)
             Catch IVDex
                 'nothing'
             End Try
@@ -180,15 +180,13 @@ Public Class FrmSetting
     ''' them. Cancel leaves the text unchanged.
     ''' </summary>
     Private Sub BtnUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUpload.Click
-        Dim DResult As System.Windows.Forms.DialogResult = FBDialog.ShowDialog()
-        If DResult = Windows.Forms.DialogResult.OK Then
+        If FBDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TboxFtpUpload.Text = FBDialog.SelectedPath
         End If
     End Sub
 
     Private Sub BtnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDownload.Click
-        Dim DResult As System.Windows.Forms.DialogResult = FBDialog.ShowDialog()
-        If DResult = Windows.Forms.DialogResult.OK Then
+        If FBDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TboxFtpDownload.Text = FBDialog.SelectedPath
         End If
     End Sub
@@ -224,13 +222,13 @@ Public Class FrmSetting
         ' previous value.
         If ChkT1.Checked = True And ChkT2.Checked = True Then
             Intjenisdata = 3
-            DaldaTec1.F_setting01("ftp", "backupjnsdata", CStr(3), True)
+            DaldaTec1.F_setting01("ftp", "backupjnsdata", "3", True)
         ElseIf ChkT1.Checked = True Then
             Intjenisdata = 1
-            DaldaTec1.F_setting01("ftp", "backupjnsdata", CStr(1), True)
+            DaldaTec1.F_setting01("ftp", "backupjnsdata", "1", True)
         ElseIf ChkT2.Checked = True Then
             Intjenisdata = 2
-            DaldaTec1.F_setting01("ftp", "backupjnsdata", CStr(2), True)
+            DaldaTec1.F_setting01("ftp", "backupjnsdata", "2", True)
         End If
 
         ' This uses the same colon-free four-digit form the load handler puts back into the masked
@@ -265,7 +263,7 @@ Public Class FrmSetting
         StrFtpServerPassw = TboxFtpPass.Text
         ' A non-numeric port becomes 0. Int truncates, so "21.9" gives 21.
         If IsNumeric(TboxFtpPort.Text) Then
-            IntFtpServerPort = CInt(Int(CObj(TboxFtpPort.Text)))
+            IntFtpServerPort = Int(TboxFtpPort.Text)
         Else
             IntFtpServerPort = 0
         End If
@@ -472,8 +470,8 @@ Public Class FrmSetting
             ' Only the first letter of the mode text is checked: "M" gives 1, "S" gives 2, and
             ' anything else, including typed text, gives 3. The stored code and IntServerTray are
             ' computed the same way and must stay in step.
-            DaldaTec1.F_setting01("tray", "server", CStr(IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "M", "1", IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "S", "2", "3"))), True)
-            IntServerTray = CInt(IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "M", 1, IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "S", 2, 3)))
+            DaldaTec1.F_setting01("tray", "server", IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "M", "1", IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "S", "2", "3")), True)
+            IntServerTray = IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "M", 1, IIf(Strings.Left(CBoEMode.Text, 1).ToUpper = "S", 2, 3))
         End If
 
         DaldaTec1.F_setting01("tray", "ipservercab", TBoxEIPCab.Text, True)
@@ -493,16 +491,14 @@ Public Class FrmSetting
     End Sub
 
     Private Sub BtnBackup1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBackup1.Click
-        Dim DResult As System.Windows.Forms.DialogResult = FBDialog.ShowDialog()
-        If DResult = Windows.Forms.DialogResult.OK Then
+        If FBDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TboxFtpBackup1.Text = FBDialog.SelectedPath
         End If
     End Sub
 
 
     Private Sub BtnBackup2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBackup2.Click
-        Dim DResult As System.Windows.Forms.DialogResult = FBDialog.ShowDialog()
-        If DResult = Windows.Forms.DialogResult.OK Then
+        If FBDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TboxFtpBackup2.Text = FBDialog.SelectedPath
         End If
     End Sub
