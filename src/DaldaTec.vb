@@ -11,13 +11,12 @@ Public Class DaldaTec
         Dim svfx As String
         Dim xmlx As DataSet
         Dim dbt As DataTable
-        Dim i As Short
         Dim qr() As DataRow
 
         Dim exl01 As Exception
         Dim exl02 As Exception
         If Not Directory.Exists(savefold) Then
-            Dim diro As DirectoryInfo = Directory.CreateDirectory(savefold)
+            Directory.CreateDirectory(savefold)
         End If
         svf = savefold & "\myconfig.xml"
         svfx = Environment.CurrentDirectory.ToString & "\Myconfig.xml"
@@ -26,13 +25,11 @@ Public Class DaldaTec
         End If
         xmlx = New DataSet
 
-        i = -1
         xmlx.ReadXml(svf)
 
         For Each dbt In xmlx.Tables
-            i = i + 1
             If LCase(dbt.TableName) = LCase(frm_name) Then
-                qr = xmlx.Tables(i).Select()
+                qr = dbt.Select()
                 If Lsta = True Then
                     Try
                         qr(0)(LCase(frm_property)) = frm_pro_val
@@ -42,7 +39,7 @@ Public Class DaldaTec
 
                 Else
                     Try
-                        frm_pro_val = CType(qr(0)(LCase(frm_property)), String)
+                        frm_pro_val = qr(0)(LCase(frm_property))
                     Catch exl02
                     End Try
                     Return frm_pro_val
@@ -94,8 +91,7 @@ Public Class DaldaTec
             cs = New CryptoStream(ms, des.CreateDecryptor(byKey, IV), CryptoStreamMode.Write)
             cs.Write(inputByteArray, 0, inputByteArray.Length)
             cs.FlushFinalBlock()
-            Dim encoding As System.Text.Encoding = System.Text.Encoding.UTF8
-            Return encoding.GetString(ms.ToArray)
+            Return Encoding.UTF8.GetString(ms.ToArray)
         Catch exd As Exception
             Return ""
         End Try
