@@ -1252,17 +1252,11 @@ Public Class Form1
         NIcon.ShowBalloonTip(10)
     End Sub
     Public Function ChilkatDownloadFtp_Program() As Boolean
-        Dim col1 As New DataColumn
-        Dim col2 As New DataColumn
-        Dim tblkey As New DataTable
-        tblkey.Columns.Add(col1)
-        tblkey.Columns.Add(col2)
-
         Dim ftpx As New Chilkat.Ftp2
         Dim sFile As String
         Dim rFile As String
         Dim b As Boolean
-        Dim fileid As Long
+        Dim filesize As Long
         Dim fn As String
         Dim nf As Integer
 
@@ -1283,7 +1277,7 @@ Public Class Form1
 
         nf = 0
         fn = ""
-        fileid = 0
+        filesize = 0
         ftpx.ListPattern = "*.zip"
 
         nf = ftpx.NumFilesAndDirs
@@ -1295,7 +1289,7 @@ Public Class Form1
                 For nx = 0 To nf - 1
                     If (ftpx.GetFilename(nx).ToLower.Contains("nornemex") = True) Then
                         fn = ftpx.GetFilename(nx)
-                        fileid = ftpx.GetSize(nx)
+                        filesize = ftpx.GetSize(nx)
                         fnz = fn.Split("_")
                         If fnz.Length = 2 Then
                             Try
@@ -1351,7 +1345,7 @@ Public Class Form1
                 FrmProgress1.Label1.Refresh()
                 Try
 
-                    FrmProgress1.PBar1.Value = Int((CDbl(ftpx.AsyncBytesReceived) / CDbl(fileid)) * 100)
+                    FrmProgress1.PBar1.Value = Int((CDbl(ftpx.AsyncBytesReceived) / CDbl(filesize)) * 100)
                 Catch ex As Exception
 
                     FrmProgress1.PBar1.Value = 100
@@ -1399,12 +1393,6 @@ Public Class Form1
         End If
     End Function
     Public Function ChilkatDownloadFtp_Koreksi() As Boolean
-        Dim col1 As New DataColumn
-        Dim col2 As New DataColumn
-        Dim tblkey As New DataTable
-        tblkey.Columns.Add(col1)
-        tblkey.Columns.Add(col2)
-
         Dim ftpx As New Chilkat.Ftp2
         Dim b As Boolean
         Dim nf As Integer
@@ -1569,7 +1557,6 @@ Public Class Form1
     Public Function FUpdate_koreksi(ByVal strflname As String) As Boolean
         Me.Cursor = Cursors.WaitCursor
         Dim conkore As New MySqlConnection
-        Dim conf As New DaldaTec
         Dim strdb As String
         Dim rtb As New RichTextBox
         Dim BooKoreksi As Boolean = True
@@ -1594,14 +1581,10 @@ Public Class Form1
             conkore.Open()
             Dim sr As StreamReader = New StreamReader(strflname)
             Dim line As String
-            Dim linedb As String
-            Dim linetr As String
 
             Dim strdbc As String
             Dim cmdx As MySqlCommand
 
-            linedb = ""
-            linetr = ""
             strdb = ""
             strdbc = ""
             rtb.Text = ""
