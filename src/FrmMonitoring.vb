@@ -126,7 +126,7 @@ Public Class FrmMonitoring
             Dim localFilename As String
             Dim remoteFilename As String
             localFilename = StrFtpDownloadFld.Trim & rowN(0)
-            remoteFilename = CStr(rowN(0))
+            remoteFilename = rowN(0)
 
             success = ftp.AsyncGetFileStart(remoteFilename, localFilename)
             If (success <> True) Then GoTo EndTHT
@@ -147,7 +147,7 @@ Public Class FrmMonitoring
                                             vbCrLf & "Bytes Received: " & Convert.ToString(ftp.AsyncBytesReceived)
                 FrmProgress1.Label1.Refresh()
                 Try
-                    FrmProgress1.PBar1.Value = (Int(ftp.AsyncBytesReceived / rowN(1) * 100))
+                    FrmProgress1.PBar1.Value = Int(ftp.AsyncBytesReceived / rowN(1) * 100)
                 Catch ex As Exception
                     FrmProgress1.PBar1.Value = 100
                 End Try
@@ -248,11 +248,11 @@ EndTHT:
         Dim RtBoxTmp As New RichTextBox
         StrArry = strflname.Split("\")
         Dim DecryptfileX As String = ""
-        Dim strflfolder As String = ""
+        Dim strzipname As String = ""
         StrFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\NorneMex"
         Try
             DecryptfileX = StrArry(StrArry.Count - 1)
-            strflfolder = DecryptfileX.ToLower
+            strzipname = DecryptfileX.ToLower
             DecryptfileX = StrFolder & "\" & Strings.Left(DecryptfileX, DecryptfileX.Length - 3) & "txt"
         Catch ex As Exception
             RtBox.AppendText("" & Now.ToString("[dd-MM-yyyy HH:mm:ss]  ") & "Update Gagal File tidak ketemu" & vbCrLf)
@@ -293,17 +293,17 @@ EndTHT:
         Try
             Dim oRead As IO.StreamReader
             oRead = New IO.StreamReader(DecryptfileX)
-            Dim str43 As String = ""
+            Dim strFirstLine As String = ""
             Do While oRead.Peek <> -1
-                str43 = oRead.ReadLine().Trim
+                strFirstLine = oRead.ReadLine().Trim
                 Exit Do
             Loop
             oRead.Close()
-            If str43.Trim <> "" Then
-                If Strings.Left(str43, 1) = "#" Then
-                    For i = str43.Trim.Length To 0 Step -1
-                        If IsNumeric(Mid(str43, i, 1)) = True Then
-                            cabang = Mid(str43, i, 1) & cabang
+            If strFirstLine.Trim <> "" Then
+                If Strings.Left(strFirstLine, 1) = "#" Then
+                    For i = strFirstLine.Trim.Length To 0 Step -1
+                        If IsNumeric(Mid(strFirstLine, i, 1)) = True Then
+                            cabang = Mid(strFirstLine, i, 1) & cabang
                         Else
                             Exit For
                         End If
@@ -312,7 +312,7 @@ EndTHT:
             End If
         Catch ex As Exception
         End Try
-        If strflfolder.Contains("personal") Then
+        If strzipname.Contains("personal") Then
             tht_cn = THTU.F_con(StrSvr, StrUser, StrPass, StrDbPersonalia)
         Else
             If cabang.Length = 6 And IsNumeric(cabang) = True Then
@@ -324,9 +324,6 @@ EndTHT:
         Try
             tht_cn.Open()
             Dim strdatax As String = ""
-            Dim strstore2 As String = ""
-            Dim StrEot As String = ""
-            Dim Strcomma As String = ""
             Dim LnCount As Long
 
             RtBoxTmp.Text = ""
