@@ -7,7 +7,7 @@ Imports System.Threading
 ''' as user daldatec. tests/run sets these up.
 ''' </summary>
 <Apartment(ApartmentState.STA), NonParallelizable>
-Public MustInherit Class JobTest
+Public MustInherit Class TrayTest
     Protected Const FtpPort As String = "2122"
     Protected Shared ReadOnly FtpDir As String = Environment.GetEnvironmentVariable("DALDATEC_FTP_DIR")
     Private Shared ReadOnly UserConfig As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "NorneMex", "myconfig.xml")

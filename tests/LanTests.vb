@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>The POS program handed on from the branch server to the branch PCs over the LAN.</summary>
 Public Class LanTests
-    Inherits JobTest
+    Inherits TrayTest
 
     Private Shared Function FreePort() As String
         Dim probe As New TcpListener(IPAddress.Loopback, 0)

@@ -1,8 +1,8 @@
 Imports System.Net
 
-''' <summary>The rules and error paths that the jobs rest on.</summary>
+''' <summary>The rules and error paths that the transfers, updates and head-office monitoring rest on.</summary>
 Public Class RuleTests
-    Inherits JobTest
+    Inherits TrayTest
 
     <Test>
     Public Sub WeekdayTimeStartsTheTransferOncePerSlotAndNeverOnSunday()

@@ -1,5 +1,5 @@
 Public Class SettingTests
-    Inherits JobTest
+    Inherits TrayTest
 
     <Test>
     Public Sub StartShowsTheModesMenuOpensMonitoringAndAnimatesTheOnlineIcon()

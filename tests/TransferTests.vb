@@ -1,7 +1,7 @@
 ''' <summary>Transfer Data ke HO (branch) and Update data dari Cabang (head office), in a culture that writes decimals with a comma.</summary>
 <SetCulture("id-ID")>
 Public Class TransferTests
-    Inherits JobTest
+    Inherits TrayTest
 
     Private ReadOnly Stamp As String = Now.ToString("ddMMyyyy")
 

@@ -1,6 +1,6 @@
 ''' <summary>Update Koreksi Program dari HO: correction files and the POS program from the FTP server.</summary>
 Public Class UpdateTests
-    Inherits JobTest
+    Inherits TrayTest
 
     ''' <summary>Zips a file into the FTP stand-in's folder, with the program's password or none.</summary>
     Private Sub UploadZip(ByVal zipName As String, ByVal file As String, Optional ByVal password As Boolean = True)
